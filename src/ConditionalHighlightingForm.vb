@@ -292,6 +292,7 @@ Public Class ConditionalHighlightingForm
         ' Clears the flag even when a Try block above exited through its Catch before resetting
         ' it.
         varLoading = False
+        UpdateControls()
     End Sub
 
     ' Convert from ISASTaskDataColumn information to AddVariableParams
@@ -402,55 +403,55 @@ Public Class ConditionalHighlightingForm
             ' box fires only when the text really changes.
             _taskModel.ColumnToHighlight_1 = ""
             tbColumnToHighlight_1.Text = ""
-            cbOperator_1.Text = ""
+            cbOperator_1.SelectedIndex = -1
             tbValue_1.Text = ""
-            cbOperand_1.Text = ""
-            cbOperator2_1.Text = ""
+            cbOperand_1.SelectedIndex = -1
+            cbOperator2_1.SelectedIndex = -1
             tbValue2_1.Text = ""
             ' The colour is reset to the selector's automatic colour rather than a fixed value.
             scsBackgroundColor_1.SetCurColor(Me.scsBackgroundColor_1.AutomaticColor)
             scsForegroundColor_1.SetCurColor(Me.scsBackgroundColor_1.AutomaticColor)
-            cbLocation_1.Text = ""
+            cbLocation_1.SelectedIndex = -1
         End If
         If ea.RoleName = column_2_to_highlight_Role AndAlso _taskModel.Column2ToHighlight.Contains(ea.VarName) Then
             _taskModel.Column2ToHighlight.Remove(ea.VarName)
             _taskModel.ColumnToHighlight_2 = ""
             tbColumnToHighlight_2.Text = ""
-            cbOperator_2.Text = ""
+            cbOperator_2.SelectedIndex = -1
             tbValue_2.Text = ""
-            cbOperand_2.Text = ""
-            cbOperator2_2.Text = ""
+            cbOperand_2.SelectedIndex = -1
+            cbOperator2_2.SelectedIndex = -1
             tbValue2_2.Text = ""
             scsBackgroundColor_2.SetCurColor(Me.scsBackgroundColor_2.AutomaticColor)
             scsForegroundColor_2.SetCurColor(Me.scsBackgroundColor_2.AutomaticColor)
-            cbLocation_2.Text = ""
+            cbLocation_2.SelectedIndex = -1
         End If
         If ea.RoleName = column_3_to_highlight_Role AndAlso _taskModel.Column3ToHighlight.Contains(ea.VarName) Then
             _taskModel.Column3ToHighlight.Remove(ea.VarName)
             _taskModel.ColumnToHighlight_3 = ""
             tbColumnToHighlight_3.Text = ""
-            cbOperator_3.Text = ""
+            cbOperator_3.SelectedIndex = -1
             tbValue_3.Text = ""
-            cbOperand_3.Text = ""
-            cbOperator2_3.Text = ""
+            cbOperand_3.SelectedIndex = -1
+            cbOperator2_3.SelectedIndex = -1
             tbValue2_3.Text = ""
             scsBackgroundColor_3.SetCurColor(Me.scsBackgroundColor_3.AutomaticColor)
             scsForegroundColor_3.SetCurColor(Me.scsBackgroundColor_3.AutomaticColor)
-            cbLocation_3.Text = ""
+            cbLocation_3.SelectedIndex = -1
         End If
 
         If ea.RoleName = column_to_sort_by_Role AndAlso _taskModel.ColumnToSortBy.Contains(ea.VarName) Then
             _taskModel.ColumnToSortBy.Remove(ea.VarName)
-            cbSortByOrder.Text = ""
+            cbSortByOrder.SelectedIndex = -1
             ' This is disabled on removing any sort-by column, however many remain assigned.
             cbSortByOrder.Enabled = False
         End If
         If ea.RoleName = column_to_page_by_Role AndAlso _taskModel.ColumnToPageBy.Contains(ea.VarName) Then
             _taskModel.ColumnToPageBy.Remove(ea.VarName)
-            cbPageByOrder.Text = ""
+            cbPageByOrder.SelectedIndex = -1
             ' Page-by order and title are reset together because both depend on a page-by column.
             cbPageByOrder.Enabled = False
-            cbPageByTitle.Text = ""
+            cbPageByTitle.SelectedIndex = -1
             cbPageByTitle.Enabled = False
         End If
 
