@@ -6,14 +6,14 @@
 ''' </summary>
 Friend Module Dialog
 
-    Friend Function WriteCsv(ByVal ParamArray lines As String()) As String
-        Dim path As String = IO.Path.GetTempFileName()
-        File.WriteAllLines(path, lines)
-        Return path
-    End Function
-
-    Friend Function Data() As CsvTaskData
-        Return New CsvTaskData(WriteCsv("Name,Age,Height", "Ann,13,60.5", """Lee, Bob"",12,58"))
+    ''' <summary>Writes the lines to pupils.csv in a new folder, so the member is "pupils".</summary>
+    Friend Function Data(ByVal ParamArray lines As String()) As CsvTaskData
+        If lines.Length = 0 Then
+            lines = {"Name,Age,Height", "Ann,13,60.5", """Lee, Bob"",12,58"}
+        End If
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        File.WriteAllLines(Path.Combine(folder, "pupils.csv"), lines)
+        Return New CsvTaskData(Path.Combine(folder, "pupils.csv"), "WORK")
     End Function
 
     Friend Function Open(ByVal settings As ConditionalHighlightingSettings) As ConditionalHighlightingForm
@@ -41,6 +41,34 @@ Friend Module Dialog
         Roles(form).SelectedNode = Role(form, roleName)
         CType(form.varSelector.Controls("btnAdd"), Button).PerformClick()
     End Sub
+
+    ''' <summary>
+    ''' Shows the task's dialog as the host does; once it is up, act works it and must close it.
+    ''' </summary>
+    Friend Function ShowTask(ByVal task As ConditionalHighlightingTask, ByVal act As Action(Of ConditionalHighlightingForm)) As ShowResult
+        Dim failure As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 20}
+        AddHandler timer.Tick,
+            Sub()
+                Dim form As ConditionalHighlightingForm = Application.OpenForms.OfType(Of ConditionalHighlightingForm)().FirstOrDefault()
+                If form IsNot Nothing AndAlso form.Visible Then
+                    timer.Stop()
+                    Try
+                        act(form)
+                    Catch ex As Exception
+                        failure = ex
+                        form.Close()
+                    End Try
+                End If
+            End Sub
+        timer.Start()
+        Dim result As ShowResult = task.Show(Nothing)
+        timer.Dispose()
+        If failure IsNot Nothing Then
+            Throw New Exception(failure.Message, failure)
+        End If
+        Return result
+    End Function
 
     Friend Sub Remove(ByVal form As ConditionalHighlightingForm, ByVal roleName As String, ByVal column As String)
         Roles(form).SelectedNode = Role(form, roleName).Nodes(column)

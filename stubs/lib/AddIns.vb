@@ -29,11 +29,34 @@ Namespace SAS.Shared.AddIns
 
     Public Interface ISASTaskData
         ReadOnly Property Accessor As ISASTaskDataAccessor
+        ReadOnly Property Library As String
+        ReadOnly Property Member As String
     End Interface
 
     ''' <summary>The host as a task sees it.</summary>
     Public Interface ISASTaskConsumer
         ReadOnly Property ActiveData As ISASTaskData
+    End Interface
+
+    Public Enum ShowResult
+        RunNow
+        Canceled
+    End Enum
+
+    ''' <summary>What the host calls on a task it has loaded.</summary>
+    Public Interface ISASTaskAddIn
+        Sub Connect(ByVal consumer As ISASTaskConsumer)
+        Sub Disconnect()
+    End Interface
+
+    ''' <summary>
+    ''' Show runs the task's dialog; SasCode is the program to run; XmlState is the task's saved
+    ''' state, which the host keeps and hands back when the task is opened again.
+    ''' </summary>
+    Public Interface ISASTask
+        Function Show(ByVal owner As IWin32Window) As ShowResult
+        ReadOnly Property SasCode As String
+        Property XmlState As String
     End Interface
 
 End Namespace

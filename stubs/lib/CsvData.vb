@@ -29,11 +29,26 @@ Public Class CsvTaskData
     Implements ISASTaskData, ISASTaskDataAccessor
 
     Private ReadOnly _path As String
+    Private ReadOnly _library As String
     Private ReadOnly _columns As New List(Of CsvColumn)
 
-    Public Sub New(ByVal path As String)
+    ''' <summary>The data set library.member, where member is the file's name.</summary>
+    Public Sub New(ByVal path As String, ByVal library As String)
         _path = path
+        _library = library
     End Sub
+
+    Public ReadOnly Property Library As String Implements ISASTaskData.Library
+        Get
+            Return _library
+        End Get
+    End Property
+
+    Public ReadOnly Property Member As String Implements ISASTaskData.Member
+        Get
+            Return IO.Path.GetFileNameWithoutExtension(_path)
+        End Get
+    End Property
 
     Public ReadOnly Property Accessor As ISASTaskDataAccessor Implements ISASTaskData.Accessor
         Get
