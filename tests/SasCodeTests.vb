@@ -1,5 +1,3 @@
-Imports System.Text.RegularExpressions
-
 ''' <summary>The rules by which GetSasCode writes the report program.</summary>
 Public Class SasCodeTests
 

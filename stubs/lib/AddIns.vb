@@ -1,5 +1,5 @@
-' Stand-in for SAS's SAS.Shared.AddIns assembly, which can't be had here: the interfaces between a
-' task and its host, with only the members that this project and the host stand-in call.
+' Stand-in for the client's SAS.Shared.AddIns assembly, which can't be had here: the interfaces
+' between a task and its host, with only the members that this project and the host stand-in call.
 Namespace SAS.Shared.AddIns
 
     Public Enum VariableGroup

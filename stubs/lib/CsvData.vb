@@ -1,6 +1,5 @@
-' Part of the host stand-in (not SAS code): a data set read from a CSV file, served to a task
-' through the SAS.Shared.AddIns stand-in interfaces, and the consumer that hands it to the task.
-Imports Microsoft.VisualBasic.FileIO
+' Part of the host stand-in (not the client's code): a data set read from a CSV file, served to a
+' task through the SAS.Shared.AddIns stand-in interfaces, and the consumer that hands it to the task.
 
 ''' <summary>The host as the task sees it: it only names the active data.</summary>
 Public Class TaskConsumer

@@ -1,5 +1,5 @@
-' Stand-in for SAS's SAS.SharedUI.Controls assembly, which can't be had here: a colour swatch with
-' only the members that this project calls. Clicking it opens a colour dialog; the colour picked
+' Stand-in for the client's SAS.SharedUI.Controls assembly, which can't be had here: a colour swatch
+' with only the members that this project calls. Clicking it opens a colour dialog; the colour picked
 ' there, like one set by SetCurColor, becomes the current colour and raises ColorSelected.
 Namespace SAS.SharedUI.Controls
 

@@ -1,4 +1,4 @@
-' Stand-in for SAS's SAS.EG.Controls assembly, which can't be had here: a working variable
+' Stand-in for the client's SAS.EG.Controls assembly, which can't be had here: a working variable
 ' selector with only the members that this project calls. The data's columns are listed on the
 ' left, the roles on the right with their assigned columns below each; pick a column and a role
 ' and press Add, or pick an assigned column and press Remove.
