@@ -493,7 +493,7 @@ Public Class ConditionalHighlightingSettings
                 End If
             Else
             End If
-            sasCode.Append(" '" + _title_text +"';")
+            sasCode.Append(" '" + _title_text.Replace("'", "''") +"';")
             sasCode.AppendLine()
         Else
         End If
@@ -835,8 +835,9 @@ Public Class ConditionalHighlightingSettings
         End If
 
         ' Closes whichever block was left open because consecutive rules share a column. Cases: 1
-        ' = 2 = 3, 1 = 2 with 3 empty, 1 = 2 with 3 different, and 2 = 3.
-        If (ColumnToHighlight_1 = ColumnToHighlight_2) or (ColumnToHighlight_2 = ColumnToHighlight_3 And ColumnToHighlight_2 <> "" And ColumnToHighlight_3 <> "") Then 
+        ' = 2 = 3, 1 = 2 with 3 empty, 1 = 2 with 3 different (also when 1 and 2 are both empty),
+        ' and 2 = 3. With no rule at all, no block is open.
+        If (ColumnToHighlight_1 = ColumnToHighlight_2 And (ColumnToHighlight_1 <> "" Or ColumnToHighlight_3 <> "")) or (ColumnToHighlight_2 = ColumnToHighlight_3 And ColumnToHighlight_2 <> "" And ColumnToHighlight_3 <> "") Then 
             sasCode.AppendFormat("  endcomp;" & Environment.NewLine)
         Else
         End If

@@ -15,11 +15,12 @@ Public Class SasCodeTests
     End Function
 
     <Theory>
-    <InlineData("Albany AMT/B", "12 PT", &HFF336699, "title1 f= 'Albany AMT/B' h= 12 PT c= cx336699 'Pupils';")>
-    <InlineData("", "", 0, "title1  'Pupils';")>
-    Public Sub Title1_WritesOnlyTheOptionsThatAreSet(ByVal font As String, ByVal height As String, ByVal color As Integer, ByVal expected As String)
+    <InlineData("Pupils", "Albany AMT/B", "12 PT", &HFF336699, "title1 f= 'Albany AMT/B' h= 12 PT c= cx336699 'Pupils';")>
+    <InlineData("Pupils", "", "", 0, "title1  'Pupils';")>
+    <InlineData("Ann's class", "", "", 0, "title1  'Ann''s class';")>
+    Public Sub Title1_WritesOnlyTheOptionsThatAreSet(ByVal title As String, ByVal font As String, ByVal height As String, ByVal color As Integer, ByVal expected As String)
         Dim settings As ConditionalHighlightingSettings = Rules("Age")
-        settings.TitleText = "Pupils"
+        settings.TitleText = title
         settings.TitleFont = font
         settings.TitleHeight = height
         settings.TitleColor = color
@@ -102,6 +103,8 @@ Public Class SasCodeTests
     <InlineData("Age", "Age", "", "compute Age|if Age|if Age|endcomp")>
     <InlineData("Age", "Height", "Height", "compute Age|if Age|endcomp|compute Height|if Height|if Height|endcomp")>
     <InlineData("Age", "", "Height", "compute Age|if Age|endcomp|compute Height|if Height|endcomp")>
+    <InlineData("", "", "Height", "compute Height|if Height|endcomp")>
+    <InlineData("", "", "", "")>
     Public Sub ComputeBlocks_AreSharedAndClosedOnce(ByVal c1 As String, ByVal c2 As String, ByVal c3 As String, ByVal expected As String)
         Dim blocks As IEnumerable(Of String) = Lines(Rules(c1, c2, c3)).
             Select(Function(line) Regex.Match(line, "^\s*(compute \w+|if \w+|endcomp)").Groups(1).Value).
