@@ -303,7 +303,7 @@ Public Class ConditionalHighlightingForm
         retVal.Name = colInfo.Name
         retVal.Label = colInfo.Label
         retVal.Format = colInfo.Format
-        retVal.Informat = colInfo.Format
+        retVal.Informat = colInfo.Informat
         retVal.MaxLength = colInfo.Length
 
         If (colInfo.Group = VariableGroup.Character) Then
@@ -410,7 +410,7 @@ Public Class ConditionalHighlightingForm
             tbValue2_1.Text = ""
             ' The colour is reset to the selector's automatic colour rather than a fixed value.
             scsBackgroundColor_1.SetCurColor(Me.scsBackgroundColor_1.AutomaticColor)
-            scsForegroundColor_1.SetCurColor(Me.scsBackgroundColor_1.AutomaticColor)
+            scsForegroundColor_1.SetCurColor(Me.scsForegroundColor_1.AutomaticColor)
             cbLocation_1.SelectedIndex = -1
         End If
         If ea.RoleName = column_2_to_highlight_Role AndAlso _taskModel.Column2ToHighlight.Contains(ea.VarName) Then
@@ -423,7 +423,7 @@ Public Class ConditionalHighlightingForm
             cbOperator2_2.SelectedIndex = -1
             tbValue2_2.Text = ""
             scsBackgroundColor_2.SetCurColor(Me.scsBackgroundColor_2.AutomaticColor)
-            scsForegroundColor_2.SetCurColor(Me.scsBackgroundColor_2.AutomaticColor)
+            scsForegroundColor_2.SetCurColor(Me.scsForegroundColor_2.AutomaticColor)
             cbLocation_2.SelectedIndex = -1
         End If
         If ea.RoleName = column_3_to_highlight_Role AndAlso _taskModel.Column3ToHighlight.Contains(ea.VarName) Then
@@ -436,7 +436,7 @@ Public Class ConditionalHighlightingForm
             cbOperator2_3.SelectedIndex = -1
             tbValue2_3.Text = ""
             scsBackgroundColor_3.SetCurColor(Me.scsBackgroundColor_3.AutomaticColor)
-            scsForegroundColor_3.SetCurColor(Me.scsBackgroundColor_3.AutomaticColor)
+            scsForegroundColor_3.SetCurColor(Me.scsForegroundColor_3.AutomaticColor)
             cbLocation_3.SelectedIndex = -1
         End If
 

@@ -603,7 +603,7 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _value_1 <> "" Then
-                sasCode.AppendFormat(" " & _value_1)
+                sasCode.Append(" " & _value_1)
             Else
             End If
             If _operand_1 <> "" Then
@@ -620,7 +620,7 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _value2_1 <> "" Then
-                sasCode.AppendFormat(" " & _value2_1)
+                sasCode.Append(" " & _value2_1)
             Else
             End If
             sasCode.AppendFormat(" then call define (")
@@ -691,7 +691,7 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _value_2 <> "" Then
-                sasCode.AppendFormat(" " & _value_2)
+                sasCode.Append(" " & _value_2)
             Else
             End If
             If _operand_2 <> "" Then
@@ -706,7 +706,7 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _value2_2 <> "" Then
-                sasCode.AppendFormat(" " & _value2_2)
+                sasCode.Append(" " & _value2_2)
             Else
             End If
             sasCode.AppendFormat(" then call define (")
@@ -777,7 +777,7 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _value_3 <> "" Then
-                sasCode.AppendFormat(" " & _value_3)
+                sasCode.Append(" " & _value_3)
             Else
             End If
             If _operand_3 <> "" Then
@@ -792,7 +792,7 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _value2_3 <> "" Then
-                sasCode.AppendFormat(" " & _value2_3) 
+                sasCode.Append(" " & _value2_3) 
             Else
             End If
             sasCode.AppendFormat(" then call define (")

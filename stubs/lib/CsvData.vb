@@ -127,6 +127,12 @@ Public Class CsvColumn
         End Get
     End Property
 
+    Public ReadOnly Property Informat As String Implements ISASTaskDataColumn.Informat
+        Get
+            Return ""
+        End Get
+    End Property
+
     Public ReadOnly Property Length As Integer Implements ISASTaskDataColumn.Length
         Get
             Return _length
