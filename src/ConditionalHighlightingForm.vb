@@ -74,29 +74,28 @@ Public Class ConditionalHighlightingForm
     ''' Fills the selector with the data's columns, declares the six roles, copies saved values into
     ''' the controls, then reassigns saved columns to their roles.
     ''' </summary>
-    Private Sub ColumnConverterForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ConditionalHighlightingForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         varLoading = False
         varSelector.ColumnsToAssignTitle = "Variables to assign:"
         varSelector.ColumnRolesTitle = "Task role:"
 
         Dim colInfo As ISASTaskDataColumn
-        Dim accessor As ISASTaskData
-        accessor = _consumer.ActiveData
+        Dim activeData As ISASTaskData
+        activeData = _consumer.ActiveData
         ' The data is opened before columns are read and closed once the roles have been added.
-        accessor.Accessor.Open()
+        activeData.Accessor.Open()
         Dim col As Integer
         Dim roleInfo As SASVariableSelector.AddRoleParams
         Dim varInfo As SASVariableSelector.AddVariableParams
 
         ' ColumnInfoByIndex is zero-based, so this runs from 0 to ColumnCount - 1.
-        For col = 0 To accessor.Accessor.ColumnCount - 1
-            colInfo = accessor.Accessor.ColumnInfoByIndex(col)
+        For col = 0 To activeData.Accessor.ColumnCount - 1
+            colInfo = activeData.Accessor.ColumnInfoByIndex(col)
             varInfo = GetVarParms(colInfo)
             varSelector.AddVariable(varInfo)
         Next
 
-        roleInfo = New SASVariableSelector.AddRoleParams
         roleInfo = New SASVariableSelector.AddRoleParams
         ' At least one column to list is required, with no upper limit.
         roleInfo.Name = columns_to_list_Role
@@ -149,7 +148,7 @@ Public Class ConditionalHighlightingForm
         roleInfo.Unique = False
         Me.varSelector.AddRole(roleInfo)
 
-        accessor.Accessor.Close()
+        activeData.Accessor.Close()
 
         ' Assigning Text to a value that matches a list item selects that item. This raises
         ' SelectedIndexChanged, which writes the same value back to the model.
@@ -195,16 +194,16 @@ Public Class ConditionalHighlightingForm
         If _taskModel.ColumnsToList.Count > 0 Then
             Try
                 varLoading = True
-                Dim columnsToList As String
-                For Each columnsToList In _taskModel.ColumnsToList
+                Dim columnToList As String
+                For Each columnToList In _taskModel.ColumnsToList
                     ' Only names that ColumnInfoByName still finds are assigned. Saved names
                     ' missing from the current data are left out of the selector but stay in the
                     ' list.
-                    colInfo = accessor.Accessor.ColumnInfoByName(columnsToList)
+                    colInfo = activeData.Accessor.ColumnInfoByName(columnToList)
                     If Not colInfo Is Nothing Then
-                        Me.varSelector.AssignVariable(columns_to_list_Role, columnsToList)
+                        Me.varSelector.AssignVariable(columns_to_list_Role, columnToList)
                     End If
-                Next columnsToList
+                Next columnToList
                 varLoading = False
             Catch ex As Exception
 
@@ -216,7 +215,7 @@ Public Class ConditionalHighlightingForm
                 varLoading = True
                 Dim column1 As String
                 For Each column1 In _taskModel.Column1ToHighlight
-                    colInfo = accessor.Accessor.ColumnInfoByName(column1)
+                    colInfo = activeData.Accessor.ColumnInfoByName(column1)
                     If Not colInfo Is Nothing Then
                         Me.varSelector.AssignVariable(column_1_to_highlight_Role, column1)
                     End If
@@ -231,7 +230,7 @@ Public Class ConditionalHighlightingForm
                 varLoading = True
                 Dim column2 As String
                 For Each column2 In _taskModel.Column2ToHighlight
-                    colInfo = accessor.Accessor.ColumnInfoByName(column2)
+                    colInfo = activeData.Accessor.ColumnInfoByName(column2)
                     If Not colInfo Is Nothing Then
                         Me.varSelector.AssignVariable(column_2_to_highlight_Role, column2)
                     End If
@@ -246,7 +245,7 @@ Public Class ConditionalHighlightingForm
                 varLoading = True
                 Dim column3 As String
                 For Each column3 In _taskModel.Column3ToHighlight
-                    colInfo = accessor.Accessor.ColumnInfoByName(column3)
+                    colInfo = activeData.Accessor.ColumnInfoByName(column3)
                     If Not colInfo Is Nothing Then
                         Me.varSelector.AssignVariable(column_3_to_highlight_Role, column3)
                     End If
@@ -261,7 +260,7 @@ Public Class ConditionalHighlightingForm
                 varLoading = True
                 Dim columnSortBy As String
                 For Each columnSortBy In _taskModel.ColumnToSortBy
-                    colInfo = accessor.Accessor.ColumnInfoByName(columnSortBy)
+                    colInfo = activeData.Accessor.ColumnInfoByName(columnSortBy)
                     ' This is enabled for any saved sort-by name, whether or not the column is
                     ' still in the data.
                     cbSortByOrder.Enabled = True
@@ -278,7 +277,7 @@ Public Class ConditionalHighlightingForm
                 varLoading = True
                 Dim pageBy As String
                 For Each pageBy In _taskModel.ColumnToPageBy
-                    colInfo = accessor.Accessor.ColumnInfoByName(pageBy)
+                    colInfo = activeData.Accessor.ColumnInfoByName(pageBy)
                     cbPageByOrder.Enabled = True
                     cbPageByTitle.Enabled = True
                     If Not colInfo Is Nothing Then
@@ -497,15 +496,15 @@ Public Class ConditionalHighlightingForm
     ''' <summary>
     ''' The box is read-only, so only code changes its text, either from role assignment or on load.
     ''' </summary>
-    Private Sub tbColumnToHighLight_1_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbColumnToHighlight_1.TextChanged
+    Private Sub tbColumnToHighlight_1_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbColumnToHighlight_1.TextChanged
         _taskModel.ColumnToHighlight_1 = tbColumnToHighlight_1.Text
     End Sub
 
-    Private Sub tbColumnToHighLight_2_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbColumnToHighlight_2.TextChanged
+    Private Sub tbColumnToHighlight_2_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbColumnToHighlight_2.TextChanged
         _taskModel.ColumnToHighlight_2 = tbColumnToHighlight_2.Text
     End Sub
 
-    Private Sub tbColumnToHighLight_3_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbColumnToHighlight_3.TextChanged
+    Private Sub tbColumnToHighlight_3_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbColumnToHighlight_3.TextChanged
         _taskModel.ColumnToHighlight_3 = tbColumnToHighlight_3.Text
     End Sub
 
