@@ -18,7 +18,7 @@ Imports System.Xml.Serialization
 <Serializable()> _
 Public Class ConditionalHighlightingSettings
 
-#Region "X and Y value Variables"
+#Region "Fields"
 
     Private _columns_to_list As New List(Of String)
     Private _column_1_to_highlight As New List(Of String)
@@ -463,8 +463,6 @@ Public Class ConditionalHighlightingSettings
     ''' </summary>
     Public Function GetSasCode(ByVal Libref As String, ByVal Member As String) As String
         Dim sasCode As New StringBuilder()
-        Dim s1 As String = ""
-        Dim s2 As String = ""
         sasCode.AppendLine()
         ' nobyline suppresses the default by-line, so the #byvar/#byval text in title2 becomes the
         ' only by-group caption.
@@ -548,7 +546,7 @@ Public Class ConditionalHighlightingSettings
             sasCode.AppendLine()
             sasCode.AppendFormat("{0}", Environment.NewLine)
             ' Proc sort part
-            sasCode.AppendFormat("proc sort data={0}.{1} out=sorted;", Libref, Member, Environment.NewLine)
+            sasCode.AppendFormat("proc sort data={0}.{1} out=sorted;", Libref, Member)
             sasCode.AppendFormat(Environment.NewLine & "by ")
             For Each var As String In ColumnToSortBy
                 If _sort_by_order = "descending" Then
@@ -571,9 +569,9 @@ Public Class ConditionalHighlightingSettings
         End If
 
         sasCode.AppendFormat("  column ")
-        For Each var_2 As String In ColumnsToList
-            sasCode.AppendFormat(var_2 & " ")
-        Next var_2
+        For Each var As String In ColumnsToList
+            sasCode.AppendFormat(var & " ")
+        Next var
 
         sasCode.AppendFormat(";" & Environment.NewLine)
 
@@ -583,15 +581,15 @@ Public Class ConditionalHighlightingSettings
             sasCode.AppendFormat("  define ")
             ' List items are appended with no separator, so the list is expected to hold one
             ' column name.
-            For Each var_3 As String In Column1ToHighlight
-                sasCode.AppendFormat(var_3)
-            Next var_3
+            For Each var As String In Column1ToHighlight
+                sasCode.AppendFormat(var)
+            Next var
             sasCode.AppendFormat(" / display;" & Environment.NewLine)
 
             sasCode.AppendFormat("  compute ")
-            For Each var_4 As String In Column1ToHighlight
-                    sasCode.AppendFormat(var_4)
-            Next var_4
+            For Each var As String In Column1ToHighlight
+                    sasCode.AppendFormat(var)
+            Next var
             sasCode.AppendFormat(";" & Environment.NewLine)
             
             ' The condition joins whichever parts are non-empty, each prefixed by a space. For
@@ -613,9 +611,9 @@ Public Class ConditionalHighlightingSettings
             ' The second comparison is written only when Operator2_1 is set. It names the columns
             ' from Column1ToHighlight, not _columntohighlight_1.
             If _operator2_1 <> "" Then
-                For Each var_5 As String In Column1ToHighlight
-                    sasCode.AppendFormat(" " & var_5)
-                Next var_5
+                For Each var As String In Column1ToHighlight
+                    sasCode.AppendFormat(" " & var)
+                Next var
                 sasCode.AppendFormat(" " & _operator2_1)
             Else
             End If
@@ -637,7 +635,6 @@ Public Class ConditionalHighlightingSettings
             ' 0 selects this rule's fixed default background. Rules 2 and 3 use different
             ' defaults.
             If _backgroundcolor_1 = 0 Then
-                Dim bgcolor_1 As Color = Color.FromArgb(_backgroundcolor_1)
                 sasCode.Append(",'style','style=[background=cxD06959") 
             Else
             End If
@@ -649,7 +646,6 @@ Public Class ConditionalHighlightingSettings
             
             ' 0 selects the fixed default foreground, which is the same for all three rules.
             If _foregroundcolor_1 = 0 Then
-                Dim fgcolor_1 As Color = Color.FromArgb(_foregroundcolor_1)
                 sasCode.Append(" foreground=cx0000ff")
             Else
             End If
@@ -673,15 +669,15 @@ Public Class ConditionalHighlightingSettings
             ' block instead of opening another.
             If ColumnToHighlight_2 <> ColumnToHighlight_1 Then
                 sasCode.AppendFormat("  define ")
-                For Each var_6 As String In Column2ToHighlight
-                    sasCode.AppendFormat(var_6)
-                Next var_6 
+                For Each var As String In Column2ToHighlight
+                    sasCode.AppendFormat(var)
+                Next var 
                 sasCode.AppendFormat(" / display;" & Environment.NewLine)
 
                 sasCode.AppendFormat("  compute ")
-                For Each var_7 As String In Column2ToHighlight
-                        sasCode.AppendFormat(var_7)
-                Next var_7
+                For Each var As String In Column2ToHighlight
+                        sasCode.AppendFormat(var)
+                Next var
                 sasCode.AppendFormat(";" & Environment.NewLine)
             Else
             End If
@@ -699,9 +695,9 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _operator2_2 <> "" Then
-                For Each var_8 As String In Column2ToHighlight
-                    sasCode.AppendFormat(" " & var_8)
-                Next var_8
+                For Each var As String In Column2ToHighlight
+                    sasCode.AppendFormat(" " & var)
+                Next var
                 sasCode.AppendFormat(" " & _operator2_2)
             Else
             End If
@@ -719,7 +715,6 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _backgroundcolor_2 = 0 Then
-                Dim bgcolor_2 As Color = Color.FromArgb(_backgroundcolor_2)
                 sasCode.Append(",'style','style=[background=cxF1DC63") 
             Else
             End If
@@ -729,7 +724,6 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _foregroundcolor_2 = 0 Then
-                Dim fgcolor_2 As Color = Color.FromArgb(_foregroundcolor_2)
                 sasCode.Append(" foreground=cx0000ff")
             Else
             End If
@@ -759,15 +753,15 @@ Public Class ConditionalHighlightingSettings
             ' gets its own define and compute blocks.
             If ColumnToHighlight_3 <> ColumnToHighlight_2 Then
                 sasCode.AppendFormat("  define ")
-                For Each var_9 As String In Column3ToHighlight
-                    sasCode.AppendFormat(var_9)
-                Next var_9
+                For Each var As String In Column3ToHighlight
+                    sasCode.AppendFormat(var)
+                Next var
                 sasCode.AppendFormat(" / display;" & Environment.NewLine)
 
                 sasCode.AppendFormat("  compute ")
-                For Each var_10 As String In Column3ToHighlight
-                        sasCode.AppendFormat(var_10)
-                Next var_10
+                For Each var As String In Column3ToHighlight
+                        sasCode.AppendFormat(var)
+                Next var
                 sasCode.AppendFormat(";" & Environment.NewLine)
             Else
             End If
@@ -785,9 +779,9 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _operator2_3 <> "" Then
-                For Each var_11 As String In Column3ToHighlight
-                   sasCode.AppendFormat(" " & var_11)
-                Next var_11
+                For Each var As String In Column3ToHighlight
+                   sasCode.AppendFormat(" " & var)
+                Next var
                 sasCode.AppendFormat(" " & _operator2_3)
             Else
             End If
@@ -805,7 +799,6 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _backgroundcolor_3 = 0 Then
-                Dim bgcolor_3 As Color = Color.FromArgb(_backgroundcolor_3)
                 sasCode.Append(",'style','style=[background=cx84AF5B") 
             Else
             End If
@@ -815,7 +808,6 @@ Public Class ConditionalHighlightingSettings
             Else
             End If
             If _foregroundcolor_3 = 0 Then
-                Dim fgcolor_3 As Color = Color.FromArgb(_foregroundcolor_3)
                 sasCode.Append(" foreground=cx0000ff")
             Else
             End If
@@ -845,13 +837,13 @@ Public Class ConditionalHighlightingSettings
         ' With nobyline set, each by group prints under its own title2 caption.
         If ColumnToPageBy.Count > 0 Then
             sasCode.AppendFormat("by ")
-            For Each var_12 As String In ColumnToPageBy
+            For Each var As String In ColumnToPageBy
                 If _page_by_order = "descending" Then
-                    sasCode.AppendFormat("descending " & var_12 & " ")
+                    sasCode.AppendFormat("descending " & var & " ")
                 Else
-                    sasCode.AppendFormat(var_12 & " ")
+                    sasCode.AppendFormat(var & " ")
                 End If
-            Next var_12
+            Next var
 
             sasCode.AppendFormat(";" & Environment.NewLine)
         End If
