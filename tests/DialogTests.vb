@@ -1,4 +1,4 @@
-''' <summary>Jobs 1 to 4: the dialog on a data set, its roles and its options.</summary>
+''' <summary>The dialog on a data set: its columns, roles and options.</summary>
 Public Class DialogTests
 
     <Fact>

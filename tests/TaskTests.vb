@@ -1,4 +1,4 @@
-''' <summary>Jobs 5 and 6: the task as the host runs it.</summary>
+''' <summary>The task as the host runs it: Run and the saved state.</summary>
 Public Class TaskTests
 
     <Fact>
